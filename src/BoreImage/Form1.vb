@@ -24,9 +24,7 @@ Public Class Form1
         Catch
             ' If Inventor is not already running start a session of Inventor
             Try
-                Dim iType As Type
-                iType = System.Type.GetTypeFromProgID("Inventor.Application")
-                _invApp = Activator.CreateInstance(iType)
+                _invApp = CreateObject("Inventor.Application")
                 _invApp.Visible = True
                 ' Only a session this form launched is quit on close. An Inventor session the user
                 ' already had open is left running.

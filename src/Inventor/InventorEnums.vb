@@ -21,4 +21,14 @@ Namespace Inventor
         kSurfaceOperation = 20484   '&H5004
         kNewBodyOperation = 20485   '&H5005
     End Enum
+
+    <TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.DocumentTypeEnum")> _
+    Public Enum DocumentTypeEnum
+        kPartDocumentObject = 12290   '&H3002
+    End Enum
+
+    <TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.ObjectTypeEnum")> _
+    Public Enum ObjectTypeEnum
+        kPartDocumentObject = 12290   '&H3002
+    End Enum
 End Namespace

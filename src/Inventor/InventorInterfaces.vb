@@ -151,13 +151,13 @@ Namespace Inventor
         ReadOnly Property Item(<[In]()> ByVal Index As Integer) As Profile
 
         ''' <summary>
-        ''' Omitting Combine sends True, and omitted Object arguments go out as missing values, not
-        ''' Nothing.
+        ''' Omitting Combine sends True, and omitted Object arguments go out as Nothing, an empty
+        ''' VARIANT.
         ''' </summary>
         <DispId(83908867)> _
-        Function AddForSolid(<[In](), [Optional](), DefaultParameterValue(True)> ByVal Combine As Boolean, _
-           <[In](), [Optional](), MarshalAs(UnmanagedType.Struct)> ByVal ProfilePathSegments As Object, _
-           <[In](), [Optional](), MarshalAs(UnmanagedType.Struct)> ByVal Reserved As Object) As Profile
+        Function AddForSolid(<[In]()> Optional ByVal Combine As Boolean = True, _
+           <[In](), MarshalAs(UnmanagedType.Struct)> Optional ByVal ProfilePathSegments As Object = Nothing, _
+           <[In](), MarshalAs(UnmanagedType.Struct)> Optional ByVal Reserved As Object = Nothing) As Profile
     End Interface
 
     <Guid("B546124B-09AA-11D5-8DEC-0010B541CAA8")> _
@@ -234,6 +234,136 @@ Namespace Inventor
         ReadOnly Property Item(<[In](), _
            MarshalAs(UnmanagedType.Struct)> ByVal Index As Object) _
            As WorkPlane
+    End Interface
+
+    ' The type library's Guids and DispIds of the interfaces below are not known here, so they are
+    ' left off: IDispatch binds their members by name, but a cast to one of them needs its Guid.
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.Application")> _
+    Public Interface Application
+        ReadOnly Property Documents() As Documents
+
+        ReadOnly Property ActiveDocument() As Document
+
+        Property Visible() As Boolean
+
+        Sub Quit()
+
+        ReadOnly Property TransientGeometry() As TransientGeometry
+
+        ReadOnly Property ActiveView() As View
+
+        Property ScreenUpdating() As Boolean
+
+        ReadOnly Property UserInterfaceManager() As UserInterfaceManager
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.Documents")> _
+    Public Interface Documents
+        ReadOnly Property Count() As Integer
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.Document")> _
+    Public Interface Document
+        ReadOnly Property DocumentType() As DocumentTypeEnum
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.Edge")> _
+    Public Interface Edge
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.Edges")> _
+    Public Interface Edges
+        ReadOnly Property Item(<[In]()> ByVal Index As Integer) As Edge
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.ExtrudeDefinition")> _
+    Public Interface ExtrudeDefinition
+        ''' <summary>
+        ''' Distance is marshaled as a VARIANT, as the distances of HoleFeatures are.
+        ''' </summary>
+        Sub SetDistanceExtent(<[In](), MarshalAs(UnmanagedType.Struct)> ByVal Distance As Object, _
+           <[In]()> ByVal ExtentDirection As PartFeatureExtentDirectionEnum)
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.ExtrudeFeature")> _
+    Public Interface ExtrudeFeature
+        ReadOnly Property StartFaces() As Faces
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.ExtrudeFeatures")> _
+    Public Interface ExtrudeFeatures
+        Function CreateExtrudeDefinition(<[In](), MarshalAs(UnmanagedType.Interface)> ByVal Profile As Profile, _
+           <[In]()> ByVal Operation As PartFeatureOperationEnum) As ExtrudeDefinition
+
+        Function Add(<[In](), MarshalAs(UnmanagedType.Interface)> ByVal Definition As ExtrudeDefinition) As ExtrudeFeature
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.Face")> _
+    Public Interface Face
+        ReadOnly Property Edges() As Edges
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.Faces")> _
+    Public Interface Faces
+        ReadOnly Property Item(<[In]()> ByVal Index As Integer) As Face
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.HoleFeatures")> _
+    Public Interface HoleFeatures
+        ''' <summary>
+        ''' Each distance is measured from the reference entity before it.
+        ''' </summary>
+        Function CreateLinearPlacementDefinition(<[In](), MarshalAs(UnmanagedType.IDispatch)> ByVal Plane As Object, _
+           <[In](), MarshalAs(UnmanagedType.IDispatch)> ByVal ReferenceEntityOne As Object, _
+           <[In](), MarshalAs(UnmanagedType.Struct)> ByVal DistanceOne As Object, _
+           <[In](), MarshalAs(UnmanagedType.IDispatch)> ByVal ReferenceEntityTwo As Object, _
+           <[In](), MarshalAs(UnmanagedType.Struct)> ByVal DistanceTwo As Object, _
+           <[In](), MarshalAs(UnmanagedType.IDispatch)> ByVal BiasPoint As Object) As LinearHolePlacementDefinition
+
+        Sub AddDrilledByThroughAllExtent(<[In](), MarshalAs(UnmanagedType.IDispatch)> ByVal PlacementDefinition As Object, _
+           <[In](), MarshalAs(UnmanagedType.Struct)> ByVal HoleDiameter As Object, _
+           <[In]()> ByVal ExtentDirection As PartFeatureExtentDirectionEnum)
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.LinearHolePlacementDefinition")> _
+    Public Interface LinearHolePlacementDefinition
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.PartFeature")> _
+    Public Interface PartFeature
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.ProfileEntity")> _
+    Public Interface ProfileEntity
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.SketchEntity")> _
+    Public Interface SketchEntity
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.SketchLine")> _
+    Public Interface SketchLine
+    End Interface
+
+    <InterfaceType(ComInterfaceType.InterfaceIsIDispatch), ComImport(), _
+      TypeIdentifier("D98A091D-3A0F-4C3E-B36E-61F62068D488", "Inventor.WorkPlane")> _
+    Public Interface WorkPlane
     End Interface
 
 End Namespace
