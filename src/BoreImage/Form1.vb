@@ -12,8 +12,9 @@ Public Class Form1
     Public Sub New()
         ' This call is required by the designer.
         InitializeComponent()
-        ' DoWork writes Label1 and ProgressBar1 straight from the worker thread. Without this
-        ' setting, those calls throw under the debugger.
+        ' DoWork reads HoleOffset, SheetOffset and Thickness from the worker thread, which this
+        ' setting leaves unchecked. Its writes to Label1 and ProgressBar1 go through Invoke, because
+        ' made straight from the worker thread they crash the form under Mono.
         CheckForIllegalCrossThreadCalls = False
         Label1.Text = "Select image and RUN to create a bore-plate"
 
@@ -169,11 +170,13 @@ Public Class Form1
         ' Create the start point of the hole using model coordinates.
         Dim startPoint As Point
         startPoint = sketch.SketchToModelSpace(tg.CreatePoint2d(5, 5))
-        ProgressBar1.Minimum = 0
-        ' Progress counts rows and steps once per finished row.
-        ProgressBar1.Maximum = imgHeight
-        ProgressBar1.Value = 0
-        ProgressBar1.Step = 1
+        Invoke(New MethodInvoker(Sub()
+                                     ProgressBar1.Minimum = 0
+                                     ' Progress counts rows and steps once per finished row.
+                                     ProgressBar1.Maximum = imgHeight
+                                     ProgressBar1.Value = 0
+                                     ProgressBar1.Step = 1
+                                 End Sub))
 
         For jpxl As Integer = 0 To imgHeight - 1
             For ipxl As Integer = 0 To imgWidth - 1
@@ -192,7 +195,7 @@ Public Class Form1
                 Dim pxlcolor As Color = bmp.GetPixel(ipxl, imgHeight - 1 - jpxl) 'Bitmap is y-reversed. Start at bottom of hole.
                 Dim sizecode As Double = GetColorCode(pxlcolor)
                 ' set form text
-                Label1.Text = "Pixel " & ipxl & ":" & jpxl & " = " & pxlcolor.R & " * " & pxlcolor.ToString & vbCrLf & "Size: " & sizecode.ToString("0.#00") & vbCrLf & "(press Shift for faster display-suppressed holes)"
+                Invoke(New MethodInvoker(Sub() Label1.Text = "Pixel " & ipxl & ":" & jpxl & " = " & pxlcolor.R & " * " & pxlcolor.ToString & vbCrLf & "Size: " & sizecode.ToString("0.#00") & vbCrLf & "(press Shift for faster display-suppressed holes)"))
                 ' Pure white pixels get no hole.
                 If sizecode > 0 Then
                     Dim holeDef As LinearHolePlacementDefinition
@@ -207,17 +210,22 @@ Public Class Form1
                 'Exit quickly if STOP BUTTON is pushed
                 If stopclick Then Exit Sub
             Next
-            ProgressBar1.PerformStep()
+            Invoke(New MethodInvoker(AddressOf ProgressBar1.PerformStep))
         Next
         'Update
         _invApp.ScreenUpdating = True
         _invApp.UserInterfaceManager.UserInteractionDisabled = False
         _invApp.ActiveView.Update()
-        Label1.Text = "Succeeded"
+        Invoke(New MethodInvoker(Sub() Label1.Text = "Succeeded"))
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Cancl.Enabled = False
+        ' Give back what Play1_Click disabled; RUN waits for a new image.
+        Button1.Enabled = True
+        HoleOffset.Enabled = True
+        SheetOffset.Enabled = True
+        Thickness.Enabled = True
 
         ' DoWork returns early on Cancel, which skips its own restore, so display and input are
         ' re-enabled here.
