@@ -26,9 +26,9 @@ Public Class Form1Tests
         Loop
     End Sub
 
-    Private Shared Sub AssertInputsBack(ByVal form As Form1)
+    Private Shared Sub AssertInputsBack(ByVal form As Form1, ByVal runAgain As Boolean)
         Assert.True(form.Button1.Enabled AndAlso form.HoleOffset.Enabled AndAlso form.SheetOffset.Enabled AndAlso form.Thickness.Enabled)
-        Assert.False(form.Play1.Enabled)
+        Assert.Equal(runAgain, form.Play1.Enabled)
         Assert.False(form.Cancl.Enabled)
     End Sub
 
@@ -61,7 +61,24 @@ Public Class Form1Tests
                          out.ToString().Split({Environment.NewLine}, StringSplitOptions.RemoveEmptyEntries))
             Assert.Equal("Succeeded", form.Label1.Text)
             Assert.Equal(2, form.ProgressBar1.Value)
-            AssertInputsBack(form)
+            AssertInputsBack(form, True)
+
+            ' A plate without area fails; the failure is shown and RUN is open for another try.
+            form.HoleOffset.Value = -1
+            form.SheetOffset.Value = 0
+            Dim box As String = Nothing
+            Using closer As New Timer() With {.Interval = 100, .Enabled = True}
+                AddHandler closer.Tick, Sub()
+                                            For Each shown As Form In Application.OpenForms
+                                                If shown IsNot form Then box = shown.Text : shown.Close() : Exit For
+                                            Next
+                                        End Sub
+                form.Play1.PerformClick()
+                WaitFor(Function() Not form.Cancl.Enabled)
+            End Using
+            Assert.NotNull(box)
+            Assert.Equal("Failed", form.Label1.Text)
+            AssertInputsBack(form, True)
         End Using
     End Sub
 
@@ -81,7 +98,7 @@ Public Class Form1Tests
             Dim holes = out.ToString().Split({"Hole at"}, StringSplitOptions.None).Length - 1
             Assert.InRange(holes, 100, 100 * 100 - 1)
             Assert.NotEqual("Succeeded", form.Label1.Text)
-            AssertInputsBack(form)
+            AssertInputsBack(form, False)
         End Using
     End Sub
 

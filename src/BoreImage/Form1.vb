@@ -62,6 +62,11 @@ Public Class Form1
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
+        If _invApp Is Nothing Then
+            MsgBox("Unable to get or start Inventor")
+            Exit Sub
+        End If
+
         ' ActiveDocument cannot be queried meaningfully when no document is open.
         If _invApp.Documents.Count = 0 Then
             MsgBox("Need to open a Part document")
@@ -94,6 +99,7 @@ Public Class Form1
             End Try
             imgWidth = imgLoad.Width
             imgHeight = imgLoad.Height
+            imgLoad.Dispose()
             PictureBox1.Image = bmp
             imgs.Text = "[" & imgWidth & "x" & imgHeight & "] pixels"
             Label1.Text = "Selected" & vbCrLf & imgPath & vbCrLf & imgWidth & "x" & imgHeight
@@ -221,11 +227,16 @@ Public Class Form1
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Cancl.Enabled = False
-        ' Give back what Play1_Click disabled; RUN waits for a new image.
+        ' Give back what Play1_Click disabled. After Cancel, RUN waits for a new image.
+        Play1.Enabled = Not stopclick
         Button1.Enabled = True
         HoleOffset.Enabled = True
         SheetOffset.Enabled = True
         Thickness.Enabled = True
+        If e.Error IsNot Nothing Then
+            Label1.Text = "Failed"
+            MsgBox(e.Error.ToString)
+        End If
 
         ' DoWork returns early on Cancel, which skips its own restore, so display and input are
         ' re-enabled here.

@@ -154,6 +154,8 @@ Namespace InventorStandIn
             Dim one() As Double = Nothing, two() As Double = Nothing
             CornerPointOne.GetPointData(one)
             CornerPointTwo.GetPointData(two)
+            ' A rectangle without area can't be sketched, so it is refused.
+            If one(0) = two(0) Or one(1) = two(1) Then Throw New ArgumentException("The rectangle's corners must differ in both coordinates")
             StandInApplication.Print("Rectangle from ({0}, {1}) to ({2}, {3})", one(0), one(1), two(0), two(1))
             Return Nothing
         End Function
