@@ -29,7 +29,7 @@ Public Class Form1Tests
     Private Shared Sub AssertInputsBack(ByVal form As Form1, ByVal runAgain As Boolean)
         Assert.True(form.Button1.Enabled AndAlso form.HoleOffset.Enabled AndAlso form.SheetOffset.Enabled AndAlso form.Thickness.Enabled)
         Assert.Equal(runAgain, form.Play1.Enabled)
-        Assert.False(form.Cancl.Enabled)
+        Assert.False(form.CancelRun.Enabled)
     End Sub
 
     <Fact>
@@ -51,7 +51,7 @@ Public Class Form1Tests
         Using form As New Form1()
             Dim out = Prepare(form, image)
             form.Play1.PerformClick()
-            WaitFor(Function() Not form.Cancl.Enabled)
+            WaitFor(Function() Not form.CancelRun.Enabled)
 
             Assert.Equal({"Rectangle from (-0.5, -0.5) to (2.7, 2.7)",
                           "Extrusion of 0.1",
@@ -74,7 +74,7 @@ Public Class Form1Tests
                                             Next
                                         End Sub
                 form.Play1.PerformClick()
-                WaitFor(Function() Not form.Cancl.Enabled)
+                WaitFor(Function() Not form.CancelRun.Enabled)
             End Using
             Assert.NotNull(box)
             Assert.Equal("Failed", form.Label1.Text)
@@ -92,8 +92,8 @@ Public Class Form1Tests
             Dim out = Prepare(form, image)
             form.Play1.PerformClick()
             WaitFor(Function() form.ProgressBar1.Value > 0)
-            form.Cancl.PerformClick()
-            WaitFor(Function() Not form.Cancl.Enabled)
+            form.CancelRun.PerformClick()
+            WaitFor(Function() Not form.CancelRun.Enabled)
 
             Dim holes = out.ToString().Split({"Hole at"}, StringSplitOptions.None).Length - 1
             Assert.InRange(holes, 100, 100 * 100 - 1)

@@ -37,7 +37,7 @@ Partial Class Form1
         Me.Play1 = New System.Windows.Forms.Button()
         Me.ProgressBar1 = New System.Windows.Forms.ProgressBar()
         Me.Button2 = New System.Windows.Forms.Button()
-        Me.Cancl = New System.Windows.Forms.Button()
+        Me.CancelRun = New System.Windows.Forms.Button()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         CType(Me.HoleOffset, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.SheetOffset, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -164,15 +164,15 @@ Partial Class Form1
         Me.Button2.Text = "Close"
         Me.Button2.UseVisualStyleBackColor = True
         '
-        'Cancl
+        'CancelRun
         '
-        Me.Cancl.Enabled = False
-        Me.Cancl.Location = New System.Drawing.Point(123, 268)
-        Me.Cancl.Name = "Cancl"
-        Me.Cancl.Size = New System.Drawing.Size(75, 23)
-        Me.Cancl.TabIndex = 15
-        Me.Cancl.Text = "Cancel"
-        Me.Cancl.UseVisualStyleBackColor = True
+        Me.CancelRun.Enabled = False
+        Me.CancelRun.Location = New System.Drawing.Point(123, 268)
+        Me.CancelRun.Name = "CancelRun"
+        Me.CancelRun.Size = New System.Drawing.Size(75, 23)
+        Me.CancelRun.TabIndex = 15
+        Me.CancelRun.Text = "Cancel"
+        Me.CancelRun.UseVisualStyleBackColor = True
         '
         'PictureBox1
         '
@@ -189,7 +189,7 @@ Partial Class Form1
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(325, 303)
         Me.Controls.Add(Me.PictureBox1)
-        Me.Controls.Add(Me.Cancl)
+        Me.Controls.Add(Me.CancelRun)
         Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.ProgressBar1)
         Me.Controls.Add(Me.Play1)
@@ -227,7 +227,7 @@ Partial Class Form1
     Friend WithEvents Play1 As System.Windows.Forms.Button
     Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
     Friend WithEvents Button2 As System.Windows.Forms.Button
-    Friend WithEvents Cancl As System.Windows.Forms.Button
+    Friend WithEvents CancelRun As System.Windows.Forms.Button
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
 
 End Class

@@ -116,7 +116,7 @@ Public Class Form1
 
 
     Private Sub Play1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Play1.Click
-        Cancl.Enabled = True
+        CancelRun.Enabled = True
         Play1.Enabled = False
         Button1.Enabled = False
         'Disable controls while doing background work
@@ -124,7 +124,7 @@ Public Class Form1
         SheetOffset.Enabled = False
         Thickness.Enabled = False
 
-        ' Cancl leaves stopclick True, so the worker only restarts after a new image is selected,
+        ' CancelRun leaves stopclick True, so the worker only restarts after a new image is selected,
         ' because that clears it.
         If stopclick = False Then
             BackgroundWorker1.RunWorkerAsync()
@@ -132,7 +132,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Cancl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancl.Click
+    Private Sub CancelRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelRun.Click
         ' The loop checks this after each pixel, so drilling stops after the current hole and
         ' keeps the holes already made.
         stopclick = True
@@ -226,7 +226,7 @@ Public Class Form1
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
-        Cancl.Enabled = False
+        CancelRun.Enabled = False
         ' Give back what Play1_Click disabled. After Cancel, RUN waits for a new image.
         Play1.Enabled = Not stopclick
         Button1.Enabled = True
