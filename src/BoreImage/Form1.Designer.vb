@@ -32,7 +32,7 @@ Partial Class Form1
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Thickness = New System.Windows.Forms.NumericUpDown()
         Me.Label4 = New System.Windows.Forms.Label()
-        Me.imgs = New System.Windows.Forms.Label()
+        Me.ImageSize = New System.Windows.Forms.Label()
         Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker()
         Me.Play1 = New System.Windows.Forms.Button()
         Me.ProgressBar1 = New System.Windows.Forms.ProgressBar()
@@ -124,14 +124,14 @@ Partial Class Form1
         Me.Label4.TabIndex = 7
         Me.Label4.Text = "Sheet thickness:"
         '
-        'imgs
+        'ImageSize
         '
-        Me.imgs.AutoSize = True
-        Me.imgs.Location = New System.Drawing.Point(24, 67)
-        Me.imgs.Name = "imgs"
-        Me.imgs.Size = New System.Drawing.Size(16, 13)
-        Me.imgs.TabIndex = 8
-        Me.imgs.Text = "..."
+        Me.ImageSize.AutoSize = True
+        Me.ImageSize.Location = New System.Drawing.Point(24, 67)
+        Me.ImageSize.Name = "ImageSize"
+        Me.ImageSize.Size = New System.Drawing.Size(16, 13)
+        Me.ImageSize.TabIndex = 8
+        Me.ImageSize.Text = "..."
         '
         'BackgroundWorker1
         '
@@ -193,7 +193,7 @@ Partial Class Form1
         Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.ProgressBar1)
         Me.Controls.Add(Me.Play1)
-        Me.Controls.Add(Me.imgs)
+        Me.Controls.Add(Me.ImageSize)
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.Thickness)
         Me.Controls.Add(Me.Label3)
@@ -221,7 +221,7 @@ Partial Class Form1
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Thickness As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents imgs As System.Windows.Forms.Label
+    Friend WithEvents ImageSize As System.Windows.Forms.Label
     Friend WithEvents Cancel1 As System.Windows.Forms.CheckBox
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents Play1 As System.Windows.Forms.Button

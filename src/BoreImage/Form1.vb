@@ -101,7 +101,7 @@ Public Class Form1
             imgHeight = imgLoad.Height
             imgLoad.Dispose()
             PictureBox1.Image = bmp
-            imgs.Text = "[" & imgWidth & "x" & imgHeight & "] pixels"
+            ImageSize.Text = "[" & imgWidth & "x" & imgHeight & "] pixels"
             Label1.Text = "Selected" & vbCrLf & imgPath & vbCrLf & imgWidth & "x" & imgHeight
             ' Each pixel is its own hole feature, so 100x100 already means up to 10,000 features.
             If imgWidth > 100 Or imgHeight > 100 Then
